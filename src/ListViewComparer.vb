@@ -40,15 +40,15 @@ Class ListViewComparer
         End If
 
         If m_SortOrder = SortOrder.Ascending Then
-            ' Here a larger number returns -1 and so comes first. Equal numbers return 0 with no
+            ' Here a larger number returns 1 and so comes after. Equal numbers return 0 with no
             ' text tie-break.
             If m_ColumnNumber = 2 Then
                 If ENumber(string_x) = ENumber(string_y) Then
                     Return 0
                 ElseIf ENumber(string_x) > ENumber(string_y) Then
-                    Return (-1)
-                ElseIf ENumber(string_x) < ENumber(string_y) Then
                     Return 1
+                ElseIf ENumber(string_x) < ENumber(string_y) Then
+                    Return (-1)
                 End If
             End If
             Return String.Compare(string_x, string_y)
@@ -57,9 +57,9 @@ Class ListViewComparer
                 If ENumber(string_x) = ENumber(string_y) Then
                     Return 0
                 ElseIf ENumber(string_y) > ENumber(string_x) Then
-                    Return (-1)
-                ElseIf ENumber(string_y) < ENumber(string_x) Then
                     Return 1
+                ElseIf ENumber(string_y) < ENumber(string_x) Then
+                    Return (-1)
                 End If
             End If
             Return String.Compare(string_y, string_x)
