@@ -2,11 +2,23 @@
 ''' Download one file and download all files (shared/JOBS.md 9 and 10).
 ''' </summary>
 Public Class DownloadTests
+    Implements IDisposable
 
     Private ReadOnly target As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
     Public Sub New()
         Directory.CreateDirectory(target)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(target, True)
+    End Sub
+
+    ''' <summary>Loads a site that asks for a login, so the downloads must use the listing's.</summary>
+    Private Sub LoadWithLogin(ByVal site As TestSite, ByVal w As MainWindow)
+        w.Form.TextBox2.Text = "ann"
+        w.Form.TextBox4.Text = "secret"
+        w.Load(site.Address)
     End Sub
 
     Private Function OpenDownloadAll(ByVal w As MainWindow) As MultipleDLForm
@@ -19,9 +31,9 @@ Public Class DownloadTests
 
     <Fact>
     Public Sub DoubleClickAFileSavesItWhereTheDialogPoints()
-        Using site As New TestSite, w As New MainWindow, d As New Dialogs
+        Using site As New TestSite("ann", "secret"), w As New MainWindow, d As New Dialogs
             Dim served() As Byte = site.AddFile("report.pdf", 300000)
-            w.Load(site.Address)
+            LoadWithLogin(site, w)
             w.Form.ListView1.Items(0).Selected = True
             ' A cancelled save dialog closes the window and downloads nothing.
             UI.Handler(w.Form, "ListView1_ItemActivate")
@@ -52,13 +64,13 @@ Public Class DownloadTests
 
     <Fact>
     Public Sub DownloadAllSavesTheListedFilesAndAsksBeforeOverwriting()
-        Using site As New TestSite, w As New MainWindow, d As New Dialogs
+        Using site As New TestSite("ann", "secret"), w As New MainWindow, d As New Dialogs
             Dim a() As Byte = site.AddFile("a.txt", 100)
             Dim b() As Byte = site.AddFile("b.bin", 70000)
             site.AddFile("c.dat", 5)
             site.AddFile("skip.log", 5)
             File.WriteAllText(Path.Combine(target, "c.dat"), "mine")
-            w.Load(site.Address)
+            LoadWithLogin(site, w)
             ' Only the files that pass the filter are queued.
             w.Form.filterName.Text = "."
             w.Form.filterType.Text = "txt bin dat"
