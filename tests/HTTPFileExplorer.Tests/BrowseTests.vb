@@ -57,6 +57,19 @@ Public Class BrowseTests
     End Sub
 
     <Fact>
+    Public Sub EscapeStopsALoad()
+        Using site As New TestSite, w As New MainWindow
+            site.AddFile("a.txt", 1)
+            ' An Escape key waiting in the queue when the load starts.
+            w.Form.BeginInvoke(Sub() UI.Handler(w.Form, "HTTPTestForm2_KeyPress", New KeyPressEventArgs(ChrW(27))))
+            w.Load(site.Address)
+            Assert.Empty(w.Form.ListView1.Items)
+            w.Load(site.Address)
+            Assert.Equal({"a.txt"}, w.Texts(w.Form.ListView1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoginAnswersASiteThatAsksForIt()
         Using site As New TestSite("ann", "secret"), w As New MainWindow
             site.AddFile("a.txt", 3)
