@@ -6,10 +6,8 @@ Public Class BrowseTests
     <Fact>
     Public Sub StartFillsFavoritesAndRecentFromTheRegistry()
         Using w As New MainWindow({"http://fav.example/"}, {"http://one.example/", "http://two.example/"})
-            Dim favs = w.Form.MenuItem14.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text)
-            Assert.Equal({"Add Current Site to Favorites", "Organize Favorites", "-", "http://fav.example/"}, favs)
-            Dim recent = w.Form.MenuItem15.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text)
-            Assert.Equal({"http://one.example/", "http://two.example/"}, recent)
+            Assert.Equal({"Add Current Site to Favorites", "Organize Favorites", "-", "http://fav.example/"}, w.MenuTexts(w.Form.MenuItem14))
+            Assert.Equal({"http://one.example/", "http://two.example/"}, w.MenuTexts(w.Form.MenuItem15))
         End Using
     End Sub
 

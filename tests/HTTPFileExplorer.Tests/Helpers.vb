@@ -84,6 +84,10 @@ Public Class MainWindow
         Return list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).ToArray()
     End Function
 
+    Public Function MenuTexts(ByVal menu As MenuItem) As String()
+        Return menu.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text).ToArray()
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each owned As Form In Form.OwnedForms
             owned.Dispose()

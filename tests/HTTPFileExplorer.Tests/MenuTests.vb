@@ -3,10 +3,6 @@
 ''' </summary>
 Public Class MenuTests
 
-    Private Function MenuTexts(ByVal menu As MenuItem) As String()
-        Return menu.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text).ToArray()
-    End Function
-
     <Fact>
     Public Sub FavoritesAddOpenAndOrganize()
         Using site As New TestSite, w As New MainWindow, d As New Dialogs
@@ -16,7 +12,7 @@ Public Class MenuTests
             w.Load(site.Address)
             UI.Handler(w.Form, "MenuItem17_Click")
             Dim sub1 As String = site.Address & "sub/"
-            Assert.Equal({site.Address, sub1}, MenuTexts(w.Form.MenuItem14).Skip(3).OrderBy(Function(s) s))
+            Assert.Equal({site.Address, sub1}, w.MenuTexts(w.Form.MenuItem14).Skip(3).OrderBy(Function(s) s))
 
             w.Form.MenuItem14.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = sub1).PerformClick()
             Assert.Equal(sub1, w.Form.cAddr.Text)
@@ -50,11 +46,11 @@ Public Class MenuTests
             Next
             w.Load(addrs(3))
             Dim expected() As String = {addrs(5), addrs(4), addrs(3), addrs(2), addrs(1)}
-            Assert.Equal(expected, MenuTexts(w.Form.MenuItem15))
+            Assert.Equal(expected, w.MenuTexts(w.Form.MenuItem15))
 
             w.Form.MenuItem15.MenuItems(4).PerformClick()
             Assert.Equal(addrs(1), w.Form.cAddr.Text)
-            Assert.Equal(expected, MenuTexts(w.Form.MenuItem15))
+            Assert.Equal(expected, w.MenuTexts(w.Form.MenuItem15))
 
             w.Form.MenuItem19.PerformClick()
             Assert.Empty(w.Form.MenuItem15.MenuItems)
