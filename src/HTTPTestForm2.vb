@@ -849,8 +849,9 @@ exitsub:
 
     Private Sub HTTPTestForm2_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
-        ' Closing is refused while any owned download form is still open.
-        If OwnedForms.GetUpperBound(0) >= 0 Then
+        ' Closing is refused while any owned download form is still open (shown). A message box
+        ' already answered can stay behind in OwnedForms, hidden, and does not count.
+        If OwnedForms.Any(Function(f) f.Visible) Then
             MsgBox("Files are still currently downloading... Please cancel all file downloads prior to closing this window.", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "Notice")
             e.Cancel = True
         End If

@@ -84,16 +84,26 @@ Public Class MenuTests
     Public Sub ExitIsRefusedWhileADownloadWindowIsOpen()
         Using site As New TestSite, w As New MainWindow, d As New Dialogs
             site.AddFile("a.txt", 1)
-            w.Load(site.Address)
-            UI.Handler(w.Form, "MenuItem10_Click")
-            Dim frm As MultipleDLForm = w.Form.OwnedForms.OfType(Of MultipleDLForm).Single()
-            UI.Handler(frm, "Button4_Click")
-            w.Form.MenuItem13.PerformClick()
-            Assert.Equal({"Notice"}, d.Captions)
-            Assert.False(w.Form.IsDisposed)
+            File.WriteAllText(Path.Combine(site.Root, "page.html"), "<html></html>")
+            Dim refused As Boolean
+            ' Run as the start does, the main window in Application.Run, with the steps inside its loop.
+            w.Form.BeginInvoke(Sub()
+                                   w.Load(site.Address & "page.html")
+                                   w.Load(site.Address)
+                                   UI.Handler(w.Form, "MenuItem10_Click")
+                                   Dim frm As MultipleDLForm = w.Form.OwnedForms.OfType(Of MultipleDLForm).Single()
+                                   UI.Handler(frm, "Button4_Click")
+                                   w.Form.MenuItem13.PerformClick()
+                                   refused = Not w.Form.IsDisposed
 
-            UI.Handler(frm, "Button2_Click")
-            w.Form.MenuItem13.PerformClick()
+                                   UI.Handler(frm, "Button2_Click")
+                                   w.Form.MenuItem13.PerformClick()
+                                   ' Ends the loop if Exit was refused again.
+                                   If Not w.Form.IsDisposed Then Application.ExitThread()
+                               End Sub)
+            Application.Run(w.Form)
+            Assert.True(refused)
+            Assert.Equal({"Error", "Notice"}, d.Captions)
             Assert.True(w.Form.IsDisposed)
         End Using
     End Sub
