@@ -46,12 +46,13 @@ Partial Public Class HTTPTestForm2
 
         ' Address box must contain a valid web address
         If cAddr.TextLength < 4 Then
+            PictureBox1.Visible = False
             Exit Sub
         Else
             baseaddr = cAddr.Text
         End If
 
-        Dim hURI As Uri = New Uri(baseaddr)
+        Dim hURI As Uri
 
         ListView2.Items.Clear()
         ListView1.Items.Clear()
@@ -69,7 +70,9 @@ Partial Public Class HTTPTestForm2
         If Not load_abort Then
 
             ' Create the web request object
+            ' (an address that is not a valid absolute URI, such as one without its scheme, fails here)
             Try
+                hURI = New Uri(baseaddr)
                 hReq = CType(HttpWebRequest.Create(hURI), HttpWebRequest)
 
             Catch ex As Exception
@@ -117,6 +120,8 @@ Partial Public Class HTTPTestForm2
 
                     Catch ex As Exception
                         lblmsg.Text = "Error:" & vbCrLf & ex.Message
+                        ' An error status such as 401 comes with a response; closing it frees its connection.
+                        If TypeOf ex Is WebException AndAlso Not CType(ex, WebException).Response Is Nothing Then CType(ex, WebException).Response.Close()
                     Finally
                         If hsr Is Nothing = False Then
                             hsr.Close()
@@ -182,7 +187,7 @@ exitsub:
         Dim r As DataRow
         Dim lines() As String
         Dim line, fldTmp, cdtTmp, fil, sizTmp, dtTmp As String
-        Dim intCntr, loopCntr, sizMath As Integer
+        Dim intCntr, loopCntr As Integer, sizMath As Long
 
         ' Get the portion of the html that we are interested in
         If html.ToLower.IndexOf("<pre>") > -1 And html.ToLower.IndexOf("</pre>") > -1 Then
@@ -270,9 +275,9 @@ exitsub:
                         fil = "Unknown"
                     End If
 
-                    ' The size text must be a whole number that fits in an Integer. The display
+                    ' The size text must be a whole number that fits in a Long. The display
                     ' form adds group separators, e.g. 1234567 becomes "1,234,567".
-                    sizMath = CInt(cdtTmp)
+                    sizMath = CLng(cdtTmp)
 
                     ' SIZE is stored as formatted text, so any ordering on it is by string, not by
                     ' number.

@@ -68,9 +68,9 @@ Class ListViewComparer
 
     ''' <summary>
     ''' Keeps only the digits 0-9: "1,024 B" gives 1024, "-5" gives 5, and text with no digits gives
-    ''' 0. A value above Integer.MaxValue makes CInt throw.
+    ''' 0. A value above Long.MaxValue makes CLng throw.
     ''' </summary>
-    Private Function ENumber(ByVal intext As String) As Integer
+    Private Function ENumber(ByVal intext As String) As Long
         Dim ValidChars As String
         Dim NewString As String
         ValidChars = "0123456789"
@@ -79,6 +79,6 @@ Class ListViewComparer
             NewString += CStr(IIf(ValidChars.IndexOf(intext.Substring(i, 1)) > -1, intext.Substring(i, 1), ""))
         Next
         If NewString = "" Then Return 0
-        Return CInt(NewString)
+        Return CLng(NewString)
     End Function
 End Class

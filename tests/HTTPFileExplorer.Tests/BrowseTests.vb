@@ -51,6 +51,11 @@ Public Class BrowseTests
             Assert.StartsWith("Error:", w.Form.lblmsg.Text)
             Assert.Contains("404", w.Form.lblmsg.Text)
             Assert.Empty(w.Form.ListView2.Items)
+
+            ' An address without its scheme is not a valid URI: a message, not a crash.
+            w.Load(site.Address.Substring("http://".Length))
+            Assert.Equal({"Error", "Error"}, d.Captions)
+            Assert.False(w.Form.PictureBox1.Visible)
         End Using
     End Sub
 

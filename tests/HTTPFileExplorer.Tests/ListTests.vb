@@ -29,18 +29,22 @@ Public Class ListTests
             site.AddFile("b.txt", 2048)
             site.AddFile("c.txt", 999)
             site.AddFile("a.txt", 10)
+            ' A file over 2 GB (sparse, so it takes no disk space).
+            Using big As FileStream = File.Create(Path.Combine(site.Root, "d.iso"))
+                big.SetLength(3000000000L)
+            End Using
             w.Load(site.Address)
             UI.Handler(w.Form, "ListView1_ColumnClick", New ColumnClickEventArgs(2))
-            Assert.Equal({"10", "999", "2,048"}, w.Texts(w.Form.ListView1, 2))
+            Assert.Equal({"10", "999", "2,048", "3,000,000,000"}, w.Texts(w.Form.ListView1, 2))
             Assert.Equal("> File Size", w.Form.ListView1.Columns(2).Text)
             UI.Handler(w.Form, "ListView1_ColumnClick", New ColumnClickEventArgs(2))
-            Assert.Equal({"2,048", "999", "10"}, w.Texts(w.Form.ListView1, 2))
+            Assert.Equal({"3,000,000,000", "2,048", "999", "10"}, w.Texts(w.Form.ListView1, 2))
             Assert.Equal("< File Size", w.Form.ListView1.Columns(2).Text)
             UI.Handler(w.Form, "ListView1_ColumnClick", New ColumnClickEventArgs(0))
-            Assert.Equal({"a.txt", "b.txt", "c.txt"}, w.Texts(w.Form.ListView1))
+            Assert.Equal({"a.txt", "b.txt", "c.txt", "d.iso"}, w.Texts(w.Form.ListView1))
             Assert.Equal("File Size", w.Form.ListView1.Columns(2).Text)
             UI.Handler(w.Form, "ListView1_ColumnClick", New ColumnClickEventArgs(0))
-            Assert.Equal({"c.txt", "b.txt", "a.txt"}, w.Texts(w.Form.ListView1))
+            Assert.Equal({"d.iso", "c.txt", "b.txt", "a.txt"}, w.Texts(w.Form.ListView1))
         End Using
     End Sub
 
