@@ -209,9 +209,8 @@ Public Class MultipleDLForm
         tStatus = CStr(ListBox1.Items.Item(LIndex))
         If tStatus.LastIndexOf(":") > -1 Then
             tStatus = tStatus.Substring(0, tStatus.LastIndexOf(":"))
-            ' Every colon in the line except the separator is removed, so the status stays the
-            ' only colon.
-            tStatus = tStatus.Replace(":", "").Trim
+            ' Colons in the file name are kept; the status is read after the last colon.
+            tStatus = tStatus.Trim
         End If
         tStatus = tStatus & " : " & NewStatus.Replace(":", "")
         ListBox1.Items.Item(LIndex) = tStatus

@@ -61,10 +61,10 @@ Public Class gFunctions
             Exit Sub
         End Try
 
-        jf = Nothing
-        HFE = Nothing
-        EVRIZA = Nothing
-        SF = Nothing
+        jf.Close()
+        HFE.Close()
+        EVRIZA.Close()
+        SF.Close()
     End Sub
 
     ''' <summary>
@@ -182,10 +182,10 @@ Public Class gFunctions
             Exit Sub
         End Try
 
-        jf = Nothing
-        HFE = Nothing
-        EVRIZA = Nothing
-        SF = Nothing
+        jf.Close()
+        HFE.Close()
+        EVRIZA.Close()
+        SF.Close()
     End Sub
 #End Region
 
