@@ -12,7 +12,7 @@ Public Class gFunctions
     ''' throwing, so the caller cannot tell whether the value was stored.
     ''' </summary>
     Public Shared Sub SetRegVal(ByVal Folder As String, ByVal KeyName As String, ByVal KeyValue As String)
-        Dim SF, EVRIZA, jf, HFE As Microsoft.Win32.RegistryKey
+        Dim SF, EVRIZA, FolderKey, HFE As Microsoft.Win32.RegistryKey
 
         SF = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
 
@@ -49,19 +49,19 @@ Public Class gFunctions
                 Exit Sub
             End Try
         End If
-        jf = HFE.OpenSubKey(Folder, True)
+        FolderKey = HFE.OpenSubKey(Folder, True)
 
         'set the key value
         Try
             ' An existing value of the same name is overwritten, and the String argument is stored
             ' as a registry string.
-            jf.SetValue(KeyName, KeyValue)
+            FolderKey.SetValue(KeyName, KeyValue)
         Catch ex As Exception
             MsgBox("Could not create registry value: " & KeyName & " in HKEY_CURRENT_USER\SOFTWARE\EVRIZA\HTTP_File_Explorer\" & Folder & " registry. You may not have permissions to access the registry." & vbCrLf & ex.Message)
             Exit Sub
         End Try
 
-        jf.Close()
+        FolderKey.Close()
         HFE.Close()
         EVRIZA.Close()
         SF.Close()
@@ -72,7 +72,7 @@ Public Class gFunctions
     ''' failure. An existing key with no values yields an empty array.
     ''' </summary>
     Public Shared Function GetRegValueNames(ByVal Folder As String) As String()
-        Dim SF, EVRIZA, jf, HFE As Microsoft.Win32.RegistryKey
+        Dim SF, EVRIZA, FolderKey, HFE As Microsoft.Win32.RegistryKey
 
         'returns an empty value if the folder doesn't exist
         SF = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE")
@@ -94,12 +94,12 @@ Public Class gFunctions
         If HFE.OpenSubKey(Folder) Is Nothing Then
             Return Nothing
         Else
-            jf = HFE.OpenSubKey(Folder)
+            FolderKey = HFE.OpenSubKey(Folder)
         End If
 
         'get the key value
         Try
-            Return jf.GetValueNames
+            Return FolderKey.GetValueNames
         Catch ex As Exception
             MsgBox("Could not return registry value names for folder: HKEY_CURRENT_USER\SOFTWARE\EVRIZA\HTTP_File_Explorer\" & Folder & " registry. You may not have permissions to access the registry." & vbCrLf & ex.Message)
         End Try
@@ -110,7 +110,7 @@ Public Class gFunctions
     ''' failure.
     ''' </summary>
     Public Shared Function GetRegValue(ByVal Folder As String, ByVal KeyName As String, Optional ByVal DefaultValue As Object = Nothing) As Object
-        Dim SF, EVRIZA, jf, HFE As Microsoft.Win32.RegistryKey
+        Dim SF, EVRIZA, FolderKey, HFE As Microsoft.Win32.RegistryKey
 
         'returns the default value if the folder doesn't exist
         SF = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE")
@@ -131,13 +131,13 @@ Public Class gFunctions
         If HFE.OpenSubKey(Folder) Is Nothing Then
             Return DefaultValue
         Else
-            jf = HFE.OpenSubKey(Folder)
+            FolderKey = HFE.OpenSubKey(Folder)
         End If
 
         'get the key value
         Try
             ' A value written by SetRegVal comes back as a String.
-            Return jf.GetValue(KeyName, DefaultValue)
+            Return FolderKey.GetValue(KeyName, DefaultValue)
         Catch ex As Exception
             MsgBox("Could not return registry value for folder: HKEY_CURRENT_USER\SOFTWARE\EVRIZA\HTTP_File_Explorer\" & Folder & " registry. You may not have permissions to access the registry." & vbCrLf & ex.Message)
         End Try
@@ -148,7 +148,7 @@ Public Class gFunctions
     ''' Missing levels are ignored silently, so deleting from an absent folder does nothing.
     ''' </summary>
     Public Shared Sub DelRegValue(ByVal Folder As String, ByVal KeyName As String)
-        Dim SF, EVRIZA, jf, HFE As Microsoft.Win32.RegistryKey
+        Dim SF, EVRIZA, FolderKey, HFE As Microsoft.Win32.RegistryKey
 
         'if the key doesn't exist - do nothing
         SF = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
@@ -169,20 +169,20 @@ Public Class gFunctions
         If HFE.OpenSubKey(Folder) Is Nothing Then
             Exit Sub
         Else
-            jf = HFE.OpenSubKey(Folder, True)
+            FolderKey = HFE.OpenSubKey(Folder, True)
         End If
 
         'delete the key value
         Try
             ' DeleteValue throws when the name is absent, so a value removed elsewhere since the
             ' list was loaded ends here with a message.
-            jf.DeleteValue(KeyName)
+            FolderKey.DeleteValue(KeyName)
         Catch ex As Exception
             MsgBox("Could not delete registry value in folder: HKEY_CURRENT_USER\SOFTWARE\EVRIZA\HTTP_File_Explorer\" & Folder & " registry. You may not have permissions to access the registry." & vbCrLf & ex.Message)
             Exit Sub
         End Try
 
-        jf.Close()
+        FolderKey.Close()
         HFE.Close()
         EVRIZA.Close()
         SF.Close()
