@@ -19,18 +19,18 @@ Public Class AboutForm
     End Sub
 
     ''' <summary>
-    ''' Chr(13) &amp; Chr(10) breaks the label text into lines.
+    ''' vbCrLf breaks the label text into lines.
     ''' </summary>
     Private Sub AboutForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim txt As String
-        txt = "HTTP File Explorer" & Chr(13) & Chr(10)
-        txt &= "Version 1.5" & Chr(13) & Chr(10)
-        txt &= "Copyright (c) 2005 NORTHWIND SAMPLE SOFTWARE" & Chr(13) & Chr(10)
-        txt &= Chr(13) & Chr(10)
-        txt &= "Use of this product provides no warranty and the user accepts all responsibility regarding proper use. NORTHWIND SAMPLE SOFTWARE or any of its affiliates may not be held liable for any damages incurred through the use of this product." & Chr(13) & Chr(10)
-        txt &= Chr(13) & Chr(10)
-        txt &= "This is Freeware." & Chr(13) & Chr(10)
-        txt &= "If you love it and want to give feedback send emails to: software@northwind-sample.example" & Chr(13) & Chr(10)
+        txt = "HTTP File Explorer" & vbCrLf
+        txt &= "Version 1.5" & vbCrLf
+        txt &= "Copyright (c) 2005 NORTHWIND SAMPLE SOFTWARE" & vbCrLf
+        txt &= vbCrLf
+        txt &= "Use of this product provides no warranty and the user accepts all responsibility regarding proper use. NORTHWIND SAMPLE SOFTWARE or any of its affiliates may not be held liable for any damages incurred through the use of this product." & vbCrLf
+        txt &= vbCrLf
+        txt &= "This is Freeware." & vbCrLf
+        txt &= "If you love it and want to give feedback send emails to: software@northwind-sample.example" & vbCrLf
         txt &= "If you are experiencing errors and would like to report them send an email to: support@northwind-sample.example"
         Label1.Text = txt
     End Sub

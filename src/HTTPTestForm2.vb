@@ -681,26 +681,26 @@ exitsub:
 
     Private Sub naddr_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles naddr.KeyPress
 
-        ' 13 is Enter, which loads the new address the same way the Load button does.
-        If Asc(e.KeyChar) = 13 Then Button2_Click(Nothing, Nothing)
+        ' Enter loads the new address the same way the Load button does.
+        If Asc(e.KeyChar) = Keys.Enter Then Button2_Click(Nothing, Nothing)
 
     End Sub
 
     Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
 
-        If Asc(e.KeyChar) = 13 Then Button2_Click(Nothing, Nothing)
+        If Asc(e.KeyChar) = Keys.Enter Then Button2_Click(Nothing, Nothing)
 
     End Sub
 
     Private Sub TextBox4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
 
-        If Asc(e.KeyChar) = 13 Then Button2_Click(Nothing, Nothing)
+        If Asc(e.KeyChar) = Keys.Enter Then Button2_Click(Nothing, Nothing)
 
     End Sub
 
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
 
-        If Asc(e.KeyChar) = 13 Then Button2_Click(Nothing, Nothing)
+        If Asc(e.KeyChar) = Keys.Enter Then Button2_Click(Nothing, Nothing)
 
     End Sub
 
@@ -790,9 +790,9 @@ exitsub:
 
     Private Sub HTTPTestForm2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
-        ' 27 is Escape. KeyPreview lets the form see it from any control, requesting that the
+        ' KeyPreview lets the form see Escape from any control, requesting that the
         ' current load stop.
-        If Asc(e.KeyChar) = 27 Then
+        If Asc(e.KeyChar) = Keys.Escape Then
             load_abort = True
         End If
 

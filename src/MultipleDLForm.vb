@@ -137,7 +137,7 @@ Public Class MultipleDLForm
                         Exit Sub
                     End If
                     If File.Exists(TextBox1.Text & FL) Then
-                        If MsgBox("Do you want to overwrite the file: " & Chr(13) & Chr(10) & TextBox1.Text & FL, MsgBoxStyle.YesNo, "Overwrite File?") <> MsgBoxResult.Yes Then
+                        If MsgBox("Do you want to overwrite the file: " & vbCrLf & TextBox1.Text & FL, MsgBoxStyle.YesNo, "Overwrite File?") <> MsgBoxResult.Yes Then
                             SetFLStatus(listBoxIndex, "Skipped")
                             Exit Sub
                         End If
