@@ -566,7 +566,7 @@ exitsub:
 
     Private Sub UpdateRecent()
 
-        Dim strType As String
+        Dim strURL As String
         Dim i As Integer
 
         ' Clear the Recent sites
@@ -575,11 +575,11 @@ exitsub:
         For i = 1 To 5
 
             ' Retrieve the recent site
-            strType = CType(gFunctions.GetRegValue("Recent", i.ToString, Nothing), String)
+            strURL = CType(gFunctions.GetRegValue("Recent", i.ToString, Nothing), String)
 
             ' Append it to the Recent menu unless it is empty
-            If Not strType Is Nothing AndAlso strType <> "" Then
-                MenuItem15.MenuItems.Add(strType, AddressOf FavItemClick)
+            If Not strURL Is Nothing AndAlso strURL <> "" Then
+                MenuItem15.MenuItems.Add(strURL, AddressOf FavItemClick)
             End If
 
         Next
