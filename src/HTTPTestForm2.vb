@@ -186,8 +186,8 @@ exitsub:
 
         Dim r As DataRow
         Dim lines() As String
-        Dim line, fldTmp, cdtTmp, fil, sizTmp, dtTmp As String
-        Dim intCntr, loopCntr As Integer, sizMath As Long
+        Dim line, cdtTmp, fil, dtTmp As String
+        Dim intCntr As Integer, sizMath As Long
 
         ' Get the portion of the html that we are interested in
         If html.ToLower.IndexOf("<pre>") > -1 And html.ToLower.IndexOf("</pre>") > -1 Then
@@ -204,7 +204,6 @@ exitsub:
         lines = html.Split(Chr(254))
 
         line = ""
-        fldTmp = ""
         cdtTmp = ""
         dtTmp = ""
         sizMath = 0
@@ -223,11 +222,8 @@ exitsub:
         filetbl.Columns.Add("DT", GetType(System.String))
 
         ' Loop thru the split results and populate the data tables
-        loopCntr = 0
-
-        For intCntr = loopCntr To lines.GetUpperBound(0)
+        For intCntr = 0 To lines.GetUpperBound(0)
             line = ""
-            fldTmp = ""
             cdtTmp = ""
             dtTmp = ""
             sizMath = 0

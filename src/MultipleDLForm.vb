@@ -86,12 +86,10 @@ Public Class MultipleDLForm
         StatusText = ""
         For Each mystr As Object In ListBox1.Items
             If CStr(mystr).LastIndexOf(":") > -1 Then
-                StatusText = ""
                 StatusText = CStr(mystr).Substring(CStr(mystr).LastIndexOf(":"))
                 StatusText = StatusText.Replace(":", "")
                 StatusText = StatusText.TrimStart
-                Dim ttxt As String = StatusText.ToLower
-                If ttxt = "queued" Then
+                If StatusText.ToLower = "queued" Then
                     QueuedCount += 1
                 Else
                     DoneCount += 1
